@@ -271,7 +271,7 @@ Partial Public Class cl11300_2017
                                 Case E_SERVIZIO_Centrale_Termica.H
                                     genCalcolo.outH.Qaux_GU(k) = qgn_out
                                 Case E_SERVIZIO_Centrale_Termica.W
-                                    genCalcolo.outH.Qgn_out(k) = 0
+                                    genCalcolo.outH.Qaux_GU(k) = 0
                             End Select
 
                             ' The W share of Qaux_GU is always set to zero, whatever the

@@ -203,4 +203,19 @@ Public Class CalcTests
         Assert.Equal(0.9, eta(New cl_Ramificazione_H("SI1") With {.LocaliHMinore4m = False, .enum_Descrizione_Maggiore4 = cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013}), 6)
     End Sub
 
+    ''' <summary>In an HW plant without priority a hot-water-only generator's auxiliary energy Qaux_GU is taken off heating.</summary>
+    <Fact> Sub Produzione_senza_priorita_generatore_solo_acs_nessun_ausiliario_sul_riscaldamento()
+        Dim calc = Calcolo()
+        Dim ct As New cl_CentraleTermica(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW) With {
+            .generatori_DB = New clCollezioneGeneratore_DB From {New clGeneratore_DB With {.ID = 1, .GUID_XML = "G1"}},
+            .generatori_XML = New clCollezioneGeneratoreBase_XML From {New clGeneratoreBase_XML With {.GUID_XML = "G1", .Servizio = cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W}},
+            .generatori_CALCOLO = New clCollezioneGeneratoreCalcolo_2013 From {New clGeneratore_Calcolo_2013(1)}}
+        ct.generatori_CALCOLO(0).outH.Qgn_out(0) = 100
+        ct.generatori_CALCOLO(0).outH.Qaux_GU(0) = 10
+        calc.CentraliTermiche = New cl_CollezioneCentraleTermica From {ct}
+        GetType(Termolog.cl11300_2017).GetMethod("Epix5_CentraliTermiche_HW_ProduzioneSenzaPriorita_W_Fattori_Separazione_H_W", Tutti).Invoke(calc, Nothing)
+        Assert.Equal(100.0, ct.generatori_CALCOLO(0).outW.Qgn_out(0))
+        Assert.Equal(0.0, ct.generatori_CALCOLO(0).outH.Qaux_GU(0))
+    End Sub
+
 End Class
