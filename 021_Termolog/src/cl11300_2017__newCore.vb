@@ -255,7 +255,7 @@ Partial Public Class cl11300_2017
                     For Each Z_W As Archivi.Edificio.clZonaRiscaldata_11300 In Me.ZoneConACS
                         Dim Ram_W As cl_Ramificazione_W = Me.Ram_W_Dict(Z_W.Id)
 
-                        If Ram_W.GUID_SI = s_W.GUID Then
+                        If Ram_W IsNot Nothing AndAlso Ram_W.GUID_SI = s_W.GUID Then
 
                             'NUOVA
                             txt_Dett.Append("Zona con ACS: ")

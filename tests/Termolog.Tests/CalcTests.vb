@@ -218,4 +218,26 @@ Public Class CalcTests
         Assert.Equal(0.0, ct.generatori_CALCOLO(0).outH.Qaux_GU(0))
     End Sub
 
+    ''' <summary>The detailed hot-water distribution counts a zone's pipe once when the next zone with hot water has no active branch.</summary>
+    <Fact> Sub Distribuzione_acs_zona_senza_ramificazione_non_ripete_i_tubi_della_precedente()
+        Dim calc = Calcolo()
+        Dim d = Cartella()
+        Dim p As New clProgetto(d, True)
+        Dim si As New cl_SistemaImpiantistico_W With {.GUID = "W1"}
+        si.Distribuzione.boolTabellareIdronico = False
+        Dim conRamo As New Edificio.clZonaRiscaldata_11300(p, d) With {.Id = 1, .Teta_w_avg_w = 40}
+        conRamo.Ramificazioni_W = New cl_Collezione_Ramificazioni_W From {New cl_Ramificazione_W("W1")}
+        Dim senzaRamo As New Edificio.clZonaRiscaldata_11300(p, d) With {.Id = 2, .Teta_w_avg_w = 40}
+        Dim tubo As New clTubazione With {.GUID_appartenenza = "1", .GUID_Ramificazione_2013 = conRamo.Ramificazioni_W(0).GUID, .Lunghezza = 10, .Diametro_est = 20,
+                                          .Disposizione_2013 = clTubazione.E_Disposizione_2013.Corrente_esterno}
+        calc.Edificio.Tubazioni_ACQUA_Utenza_Secondario_W = New clCollezioneTubazioni From {tubo}
+        calc.SistemiImpiantistici_W = New cl_Collezione_SistemaImpiantistico_W From {si}
+        calc.ZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(p, d) From {conRamo, senzaRamo}
+        calc.ZoneConACS = calc.ZoneRiscaldate
+        GetType(Termolog.cl11300).GetMethod("CreaDizionari", Tutti).Invoke(calc, Nothing)
+        GetType(Termolog.cl11300_2017).GetMethod("Epix5_W_Distribuzione_Perdite_e_Recuperi", Tutti).Invoke(calc, Nothing)
+        Assert.True(tubo.OUT.Ql_d(0) > 0)
+        Assert.Equal(tubo.OUT.Ql_d(0), si.outDIS.Ql_W_d_utenza(0), 6)
+    End Sub
+
 End Class
