@@ -213,7 +213,8 @@ Partial Public Class cl11300_2017
         ' position is one of three: piano_terra, piano_altro or piano_sottotetto.
         Select Case Ram_H.enum_Descrizione_Maggiore4
 
-          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013
+          Case Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_esterna_isolata_2013,
+               Archivi.cl_Ramificazione_H.E_SISTEMA_DI_EMISSIONE_Hmaggiore4.Radiatori_su_parete_interna_2013
 
             Select Case Ram_H.outCT_2013.indexCaricoTermico
 
