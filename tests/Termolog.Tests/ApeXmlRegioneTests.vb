@@ -85,4 +85,19 @@ Public Class ApeXmlRegioneTests
             messaggi.Stop()
         End Try
     End Sub
+
+    ' A unit of a building without centralized heating whose only pump energy lies in its cooling calculation: the
+    ' heat pump counts as a renewable source of the unit (the APE plant table names it).
+    <Fact> Sub Pompa_rinnovabile_dal_solo_raffrescamento_dell_unita()
+        Dim prima = ClGlobal.edificio
+        ClGlobal.edificio = New TERMOLOG.Archivi.Edificio.Edificio(True)
+        Try
+            Dim ua As New TERMOLOG.Archivi.Edificio.UnitàImmobiliare("Appartamento")
+            ua.out_UnitaCalcoloC_2013.Qos_POMPE(6) = 12
+            Dim ape = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Termolog.Elementi.Attestato))
+            Assert.True(CBool(Esegui(ape, "PompaRen", ua)))
+        Finally
+            ClGlobal.edificio = prima
+        End Try
+    End Sub
 End Class

@@ -408,10 +408,10 @@ Partial Public Class Attestato
         Else
             For i = 0 To 11
                 p += ui.out_UnitaCalcoloH_2013.Qos_POMPE(i)
-                p += ui.out_UnitaCalcoloH_2013.Qos_POMPE(i)
-                p += ui.out_UnitaCalcoloH_2013.Qos_POMPE(i)
-                p += ui.out_UnitaCalcoloH_2013.Qos_POMPE(i)
-                p += ui.out_UnitaCalcoloH_2013.Qos_POMPE(i)
+                p += ui.out_UnitaCalcoloW_2013.Qos_POMPE(i)
+                p += ui.out_UnitaCalcoloC_2013.Qos_POMPE(i)
+                p += ui.out_UnitaCalcoloL_2013.Qos_POMPE(i)
+                p += ui.out_UnitaCalcoloV_2013.Qos_POMPE(i)
             Next i
         End If
         ' True only when the summed pump energy is strictly positive.
