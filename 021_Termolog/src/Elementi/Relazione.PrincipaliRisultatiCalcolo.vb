@@ -140,7 +140,7 @@ Partial Public Class Relazione
                     If Edificio.CENTRALIZZATO_Riscaldamento Then
                         i = i + 1
                     End If
-                    If i > 1 Then
+                    If i > 0 Then
                         table.Rows.Add(TableAddPosition.Bottom, i)
                     End If
                     Dim r As Integer = 3
@@ -219,7 +219,7 @@ Partial Public Class Relazione
 
                     If Edificio.CENTRALIZZATO_Riscaldamento Then i = i + 1
 
-                    If i > 1 Then
+                    If i > 0 Then
                         table.Rows.Add(TableAddPosition.Bottom, i)
                     End If
 
@@ -374,7 +374,7 @@ Partial Public Class Relazione
                         ' Each unit takes a block of four rows: real, reference, check, and a
                         ' fourth row that is not written. Example: 3 units gives i = 2, so 8 rows
                         ' are appended and the blocks start at rows 3, 7 and 11.
-                        If i > 1 Then
+                        If i > 0 Then
                             table.Rows.Add(TableAddPosition.Bottom, i * 4)
                         End If
                         Dim r As Integer = 3
