@@ -52,6 +52,31 @@ Partial Public Class EstesoV5
                     confineTerreno.superficieOpaca(iopaca).capacitaTermica = GetCampoRound(outinv.C, 4)
                     iopaca += 1
 
+                Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA
+                    ReDim Preserve confineTerreno.superficieOpaca(iopaca)
+                    confineTerreno.superficieOpaca(iopaca) = New APEV5.documentoDatiCalcoloFabbricatoSubEdificioLocaleTrasmissioneConfineTerrenoSuperficieOpaca
+                    Dim ric As New Precalcolata
+                    ric.RetrieveFromId(Programma.Nome_dbRelazioneCorrente(foldertemp), disp.IDStruttura, Nothing)
+                    Select Case ric.Tipo
+                        Case Precalcolata.E_TIPO_PRECALCOLATA.PARETE, Precalcolata.E_TIPO_PRECALCOLATA.PORTA
+                            confineTerreno.superficieOpaca(iopaca).tipo = 0
+                        Case Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO
+                            confineTerreno.superficieOpaca(iopaca).tipo = 1
+                        Case Precalcolata.E_TIPO_PRECALCOLATA.COPERTURA, Precalcolata.E_TIPO_PRECALCOLATA.SOFFITTO
+                            confineTerreno.superficieOpaca(iopaca).tipo = 2
+                    End Select
+                    confineTerreno.superficieOpaca(iopaca).descrizione = ric.Nome
+                    confineTerreno.superficieOpaca(iopaca).superficieDisperdente = GetCampoRound(disp.AreaNetta, 4)
+                    confineTerreno.superficieOpaca(iopaca).trasmittanza = GetCampoRound(ric.U, 4)
+                    If disp.beta <= 90 Then
+                        confineTerreno.superficieOpaca(iopaca).inclinazione = disp.beta
+                    Else
+                        confineTerreno.superficieOpaca(iopaca).inclinazione = disp.beta - 90
+                    End If
+                    confineTerreno.superficieOpaca(iopaca).fonteTrasmittanza = 0
+                    confineTerreno.superficieOpaca(iopaca).idComponenteStratigrafia = "Stratigrafia " & ric.Id
+                    confineTerreno.superficieOpaca(iopaca).capacitaTermica = GetCampoRound(outinv.C, 4)
+                    iopaca += 1
 
                 Case TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.PONTE
                     Dim ric As New PonteTermico

@@ -53,4 +53,29 @@ Public Class EsportaApeV5Tests
         End Try
     End Sub
 
+    ''' <summary>A room's floor on the ground made of a precalculated structure of the report: the ground boundary lists it as
+    ''' an opaque surface with the structure's name and U, the dispersion's area and the precalculated source 0.</summary>
+    <Fact> Sub Pavimento_precalcolato_verso_terreno_esportato()
+        Dim d = Path.Combine(Path.GetTempPath(), "g126_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(d)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "relazione.sdf"), Path.Combine(d, "relazione.rel"))
+        TERMOLOG.Archivi.AggiornaDB.AggiornaRelazioneSDF(Path.Combine(d, "relazione.rel"))
+        Dim prec As New TERMOLOG.Archivi.Elementi.Precalcolata With {.Nome = "Solaio a terra", .Tipo = TERMOLOG.Archivi.Elementi.Precalcolata.E_TIPO_PRECALCOLATA.PAVIMENTO, .U = 0.8}
+        Assert.True(prec.writeOnDB(TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(d)))
+        Dim disp As New TERMOLOG.Archivi.Edificio.clDispersione_11300 With {.tipoStrutt = TERMOLOG.Archivi.clProprietaProgetto.E_TIPO_STRUTTURA.STRUTTURA_PRECALCOLATA, .IDStruttura = prec.Id, .U = 0.8, .AreaNetta = 20, .beta = 180}
+        Dim esporta = FormatterServices.GetUninitializedObject(GetType(Termolog.EstesoV5))
+        GetType(Termolog.EstesoV5).GetField("foldertemp", Tutti).SetValue(esporta, d)
+        Dim metodo = GetType(Termolog.EstesoV5).GetMethod("DispersioniTerreno", Tutti)
+        Dim args = {disp, Nothing, Nothing, disp.OutINV, 0, 0, Activator.CreateInstance(metodo.GetParameters()(6).ParameterType.GetElementType())}
+        metodo.Invoke(esporta, args)
+        Dim superfici = CType(args(6).GetType().GetProperty("superficieOpaca").GetValue(args(6)), Array)
+        Assert.Equal(1, CInt(args(5)))
+        Dim s = superfici.GetValue(0)
+        Assert.Equal("Solaio a terra", CStr(s.GetType().GetProperty("descrizione").GetValue(s)))
+        Assert.Equal(1, CInt(s.GetType().GetProperty("tipo").GetValue(s)))
+        Assert.Equal(0.8, CDbl(s.GetType().GetProperty("trasmittanza").GetValue(s)), 3)
+        Assert.Equal(20.0, CDbl(s.GetType().GetProperty("superficieDisperdente").GetValue(s)), 3)
+        Assert.Equal(0, CInt(s.GetType().GetProperty("fonteTrasmittanza").GetValue(s)))
+    End Sub
+
 End Class
