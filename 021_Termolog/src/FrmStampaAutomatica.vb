@@ -361,7 +361,7 @@ Partial Public Class FrmStampaAutomatica
                     Case clProgetto.E_INTERVENTI_LEGGE90.NN_Ristrutturazione_importante_di_secondo_livello
                         nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema2_EmiliaRomagna.txt")
                     Case clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto
-                        nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema2_EmiliaRomagna.txt")
+                        nometemplatetxt = IO.Path.Combine(Strumenti.Programma.Folder_Templates(), "Relazione_Schema3_EmiliaRomagna.txt")
                 End Select
         End Select
     End Function

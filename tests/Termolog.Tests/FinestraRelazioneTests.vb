@@ -70,4 +70,14 @@ Public Class FinestraRelazioneTests
         End Using
     End Sub
 
+    ''' <summary>The report template of an Emilia-Romagna project whose intervention is the renovation of the plant: schema 3,
+    ''' as for the national and Lombardy decrees.</summary>
+    <Fact> Sub RelazioneEmiliaRomagna_RistrutturazioneImpianto_Schema3()
+        Dim p As New clProgetto With {.Decreto = clProgetto.eDECRETO.Legge90_EMILIA_ROMAGNA,
+            .TipoIntervento_Legge90 = clProgetto.E_INTERVENTI_LEGGE90.NN_Riqualificazione_energetica_ristrutturazione_di_impianto}
+        Dim form = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(FrmStampaAutomatica))
+        Dim nome = CStr(CType(Membro(form, "nometemplatetxt"), MethodInfo).Invoke(form, {p}))
+        Assert.Equal("Relazione_Schema3_EmiliaRomagna.txt", Path.GetFileName(nome))
+    End Sub
+
 End Class
