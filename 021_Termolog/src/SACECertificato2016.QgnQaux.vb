@@ -46,11 +46,11 @@ Partial Public Class SACECertificato2016
 
             Select Case servizio
 
-                ' For the combined service, both the outH and the outW seasonal totals go into
+                ' For the combined service, both the outH and the outC seasonal totals go into
                 ' a single sum.
                 Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                     QauxH_raff_H += c.generatori_CALCOLO(ngen).outH.Qaux_Stagionale
-                    QauxH_raff_H += c.generatori_CALCOLO(ngen).outW.Qaux_Stagionale
+                    QauxH_raff_H += c.generatori_CALCOLO(ngen).outC.Qaux_Stagionale
                 Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H
                     QauxH += c.generatori_CALCOLO(ngen).outH.Qaux_Stagionale
                 Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W

@@ -170,4 +170,19 @@ Public Class CertTests
         Assert.Equal("200", CStr(d.Attribute("valore")))
         Assert.Equal("", CENED20.ClCENED_Plus_2_0.GetValoreCENED2(xmlIn, "u"))
     End Sub
+    ' SaCe 2016 auxiliary energy of one generator (MJ to kWh): a heating-and-cooling plant adds its heating and cooling
+    ' shares.
+    <Fact>
+    Public Sub SACE2016_AusiliariDelleCentraliCombinate()
+        Dim gen As New TERMOLOG.Archivi.clGeneratore_Calcolo_2013
+        gen.outH.Qaux_gn(0) = 36 : gen.outC.Qaux_gn(0) = 72 : gen.outW.Qaux_gn(0) = 360
+        Dim cen As New TERMOLOG.Archivi.cl_CentraleTermica With {.generatori_CALCOLO = New TERMOLOG.Archivi.clCollezioneGeneratoreCalcolo_2013 From {gen}}
+        Dim dettagli = CType(System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(clSalvataggio_DettagliImpianto_2013)), clSalvataggio_DettagliImpianto_2013)
+        dettagli.CentraliTermiche = New TERMOLOG.Archivi.cl_CollezioneCentraleTermica From {cen}
+        Dim sace = System.Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(SACECertificato2016))
+        Const Tutti = System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.NonPublic
+        GetType(SACECertificato2016).GetField("DettagliImpianto", Tutti).SetValue(sace, dettagli)
+        Dim qaux = GetType(SACECertificato2016).GetMethod("getQauxTotPerVettoreServizio", Tutti)
+        Assert.Equal(30.0, CDbl(qaux.Invoke(sace, {"", TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC, cen, 0})), 3)
+    End Sub
 End Class
