@@ -55,6 +55,9 @@ Partial Public Class SACECertificato2016
                     QauxH += c.generatori_CALCOLO(ngen).outH.Qaux_Stagionale
                 Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W
                     QauxW += c.generatori_CALCOLO(ngen).outW.Qaux_Stagionale
+                Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
+                    QauxH += c.generatori_CALCOLO(ngen).outH.Qaux_Stagionale
+                    QauxW += c.generatori_CALCOLO(ngen).outW.Qaux_Stagionale
 
                 Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C
                     QauxC += c.generatori_CALCOLO(ngen).outC.Qaux_Stagionale
@@ -71,6 +74,8 @@ Partial Public Class SACECertificato2016
                 Return QauxC / 3.6
             Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC
                 Return QauxH_raff_H / 3.6
+            Case Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW
+                Return (QauxH + QauxW) / 3.6
             ' Services not listed above return 0.
             Case Else
                 Return 0

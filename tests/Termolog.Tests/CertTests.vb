@@ -171,7 +171,7 @@ Public Class CertTests
         Assert.Equal("", CENED20.ClCENED_Plus_2_0.GetValoreCENED2(xmlIn, "u"))
     End Sub
     ' SaCe 2016 auxiliary energy of one generator (MJ to kWh): a heating-and-cooling plant adds its heating and cooling
-    ' shares.
+    ' shares, a heating-and-hot-water plant its heating and hot-water shares.
     <Fact>
     Public Sub SACE2016_AusiliariDelleCentraliCombinate()
         Dim gen As New TERMOLOG.Archivi.clGeneratore_Calcolo_2013
@@ -184,5 +184,6 @@ Public Class CertTests
         GetType(SACECertificato2016).GetField("DettagliImpianto", Tutti).SetValue(sace, dettagli)
         Dim qaux = GetType(SACECertificato2016).GetMethod("getQauxTotPerVettoreServizio", Tutti)
         Assert.Equal(30.0, CDbl(qaux.Invoke(sace, {"", TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HC, cen, 0})), 3)
+        Assert.Equal(110.0, CDbl(qaux.Invoke(sace, {"", TERMOLOG.Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.HW, cen, 0})), 3)
     End Sub
 End Class
