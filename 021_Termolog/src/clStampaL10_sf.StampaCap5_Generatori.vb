@@ -303,7 +303,7 @@ Partial Public Class clStampaL10_sf
                         Continue For
                     End If
 
-                    Dim centrale As Archivi.cl_CentraleTermica = risultati_2013.CentraliTermiche_W.Where(Function(x) x.GUID_SI_H = sist.GUID).FirstOrDefault
+                    Dim centrale As Archivi.cl_CentraleTermica = risultati_2013.CentraliTermiche_W.Where(Function(x) x.GUID_SI_W = sist.GUID).FirstOrDefault
 
                     If IsNothing(centrale) Then
 
@@ -329,11 +329,9 @@ Partial Public Class clStampaL10_sf
                             End If
 
 
-                            ' After this check, only generators whose Servizio is neither
-                            ' Riscaldamento nor ACS reach a sheet in this pass.
+                            ' Heating-only generators are passed over here; hot-water ones go on to
+                            ' their sheet.
                             If gen.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.H Then
-                                Continue For
-                            ElseIf gen.Servizio = Archivi.cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W Then
                                 Continue For
                             End If
                             Dim genDB As Archivi.clGeneratore_DB = centrale.generatori_DB.FindByGUID_XML(gen.GUID_XML)
@@ -470,7 +468,7 @@ Partial Public Class clStampaL10_sf
                     End If
 
 
-                    Dim centrale As Archivi.cl_CentraleTermica = risultati_2013.CentraliTermiche_C.Where(Function(x) x.GUID_SI_H = sist.GUID).FirstOrDefault
+                    Dim centrale As Archivi.cl_CentraleTermica = risultati_2013.CentraliTermiche_C.Where(Function(x) x.GUID_SI_C = sist.GUID).FirstOrDefault
 
                     If IsNothing(centrale) Then
 

@@ -36,4 +36,39 @@ Public Class StampaL10Tests
         Assert.Contains("Valore_Ver_TRAS: " & 0.28.ToString("N3"), testo)
     End Sub
 
+    ''' <summary>Chapter 5's generator sheets of a dwelling with a hot-water plant (an electric heater serving hot water
+    ''' only) and a cooling plant (a heat pump), each found by its own system: both sheets are written.</summary>
+    <Fact> Sub Capitolo5_generatori_di_acs_e_di_raffrescamento_hanno_la_loro_scheda()
+        FinestraPulsantiTests.FinestraConNuovoProgetto()
+        ClGlobal.prog.EdificioNonDotatoDiImpianto_ACS_2013 = False
+        ClGlobal.prog.EdificioNonDotatoDiImpianto_RAFF_2013 = False
+        Dim ui = ClGlobal.edificio.UnitàImmobiliari(0)
+        Dim zona As New Edificio.clZonaRiscaldata_11300(ClGlobal.prog, ClGlobal.folderTemp) With {.GUID_UI = ui.GUID, .boolRaffrescamentoPresente = True}
+        zona.Ramificazioni_W = New cl_Collezione_Ramificazioni_W From {New cl_Ramificazione_W("SIW")}
+        zona.Ramificazioni_C = New cl_Collezione_Ramificazioni_C From {New cl_Ramificazione_C("SIC") With {.boolAttiva_2013 = True}}
+        ClGlobal.edificio.SistemiImpiantistici_W.Add(New cl_SistemaImpiantistico_W With {.GUID = "SIW"})
+        ClGlobal.edificio.SistemiImpiantistici_C.Add(New cl_SistemaImpiantistico_C With {.GUID = "SIC"})
+        Dim risultati As New clCertificazione_OUTPUT With {.CentraliTermiche_H = New cl_CollezioneCentraleTermica, .CentraliTermiche_W = New cl_CollezioneCentraleTermica, .CentraliTermiche_C = New cl_CollezioneCentraleTermica}
+        Dim acs As New cl_CentraleTermica(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W) With {.GUID_SI_W = "SIW"}
+        Dim raff As New cl_CentraleTermica(cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C) With {.GUID_SI_C = "SIC"}
+        For Each c In {Tuple.Create(acs, CType(New clGeneratore_EnergiaElettrica(ClGlobal.folderTemp, acs.GUID, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.W) With {.categoria = clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.GENERATORE_A_ENERGIA_ELETTRICA}, clGeneratoreBase_XML), risultati.CentraliTermiche_W),
+                       Tuple.Create(raff, CType(New clPompaDiCalore(ClGlobal.folderTemp, raff.GUID, clGeneratoreBase_XML.E_CATEGORIA_GENERATORE.POMPA_DI_CALORE_A_COMPRESSIONE_DI_VAPORE, cl_CentraleTermica.E_SERVIZIO_Centrale_Termica.C), clGeneratoreBase_XML), risultati.CentraliTermiche_C)}
+            Dim ct = c.Item1, id = 1 + CInt(ct.Servizio)
+            c.Item2.GUID_XML = "G" & ct.Servizio.ToString()
+            ct.generatori_XML = New clCollezioneGeneratoreBase_XML From {c.Item2}
+            ct.generatori_DB = New clCollezioneGeneratore_DB From {New clGeneratore_DB With {.ID = id, .GUID_XML = c.Item2.GUID_XML}}
+            ct.generatori_CALCOLO = New clCollezioneGeneratoreCalcolo_2013 From {New clGeneratore_Calcolo_2013 With {.ID_DB = id}}
+            ClGlobal.edificio.CentraliTermiche.Add(ct)
+            c.Item3.Add(ct)
+        Next
+
+        Dim stampa As New Termolog.clStampaL10_sf
+        Dim zr As New Edificio.clCollezione_ZoneRiscaldate(ClGlobal.prog, ClGlobal.folderTemp)
+        zr.Add(zona)
+        GetType(Termolog.clStampaL10_sf).GetField("ZR", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(stampa, zr)
+        Dim fogli = stampa.stampaCap5_GENERATORI(Path.Combine(ClGlobal.folderTemp, "Capitolo5.doc"), New Dictionary(Of String, String), ui, risultati)
+
+        Assert.Equal({"Capitolo5_gen_GW.doc", "Capitolo5_gen_GC.doc"}, fogli.Select(Function(x) Path.GetFileName(x)))
+    End Sub
+
 End Class
