@@ -1695,16 +1695,16 @@ Public Class clStampaRelazioneModello
             ListaDataset.Add(relation)
 
 
-            ' Each value is "-" whenever its feature flag is off. The numbers are formatted N2
-            ' in the current culture.
+            ' Each value after the service is "-" whenever its feature flag is off. The numbers
+            ' are formatted N2 in the current culture.
             Dim Sir As String = IIf(item.boolRecuperoCalore, item.RecuperoCalore_PortataNom.ToString("N2"), "-")
-            Dim Etar As String = IIf(item.boolRecuperoCalore, item.RecuperoCalore_PortataNom.ToString("N2"), "-")
+            Dim Serv As String = TERMOLOG.Archivi.cl_UTA.Servizio_DaEnum_aString(item.Servizio)
             Dim Etac As String = IIf(item.boolRecuperoCalore, item.RecuperoCalore_PercEfficienzaNom.ToString("N2"), "-")
             Dim Auxma As String = IIf(item.boolVentilatoreMandata, item.VentilatoreMandata_PortataNom.ToString("N2"), "-")
             Dim Auxre As String = IIf(item.boolVentilatoreRipresa, item.VentilatoreRipresa_PortataNom.ToString("N2"), "-")
             Dim tipobattrisc As String = IIf(item.boolPrePostRiscaldamento, TERMOLOG.Archivi.Globale.GetEnumDescription(item.PrePostRiscaldamento_Tipo), "-")
             Dim tipobattraff As String = IIf(item.boolPreRaffrescamento, TERMOLOG.Archivi.Globale.GetEnumDescription(item.PreRaffrescamento_Tipo), "-")
-            ds.Tables("UTA").Rows.Add(item.Nome, Sir, Etar, Etac, Auxma, Auxre, tipobattrisc, tipobattraff, IIf(temp = True, "Elenco delle unità di trattamento aria presenti", ""))
+            ds.Tables("UTA").Rows.Add(item.Nome, Serv, Sir, Etac, Auxma, Auxre, tipobattrisc, tipobattraff, IIf(temp = True, "Elenco delle unità di trattamento aria presenti", ""))
 
 
             doc.MailMerge.ExecuteNestedGroup(ds, ListaDataset) 'EXECUTE_MAIL_MERGE
