@@ -216,39 +216,39 @@ Public Class ScalaMobile
     End Function
 
     ''' <summary>
-    ''' Class index. When F13 is 1, F19 gives classes 1 to 4 with bounds at 4.5, 6 and 8. When
-    ''' F13 is 3, F19 gives 1 to 3. Otherwise F22 gives 1 to 3 with bounds at 45 and 60.
-    ''' Example: F13=1 and F19=5 gives 2.
+    ''' Class index. F13 is the E_TIPOLOGIA_SCALAMOBILE value. For an escalator, F19 gives classes
+    ''' 1 to 4 with bounds at 4.5, 6 and 8. For an inclined walkway, F19 gives 1 to 3. Otherwise
+    ''' F22 gives 1 to 3 with bounds at 45 and 60. Example: an escalator with F19=5 gives 2.
     ''' </summary>
     Shared Function CodificaPerClasIIFInf(F13 As Single, F19 As Single, F22 As Single) As Single
-        CodificaPerClasIIFInf = IIf(F13 = 1,
+        CodificaPerClasIIFInf = IIf(F13 = E_TIPOLOGIA_SCALAMOBILE.SCALA_MOBILE,
                                     IIf(F19 <= 4.5, 1, IIf(F19 <= 6, 2, IIf(F19 <= 8, 3, 4))),
-                                        IIf(F13 = 3,
+                                        IIf(F13 = E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_INCLINATO,
                                             IIf(F19 <= 4.5, 1, IIf(F19 <= 6, 2, 3)),
                                             IIf(F22 <= 45, 1, IIf(F22 <= 60, 2, 3))))
     End Function
     Shared Function PotenzaPiuBassaPerInterpolazione(F13 As Single, F61 As Single) As Single
-        ' The F13 branches match CodificaPerClasIIFInf: 1 uses the four-step table, 2 uses the
-        ' 30/45/60 table, and any other value uses the three-step table.
-        Return IIf(F13 = 1, CERCAVERT_1(F61), IIf(F13 = 2, CERCAVERT_3(F61), CERCAVERT_2(F61)))
+        ' The F13 branches match CodificaPerClasIIFInf: an escalator uses the four-step table, a
+        ' horizontal walkway the 30/45/60 table, and an inclined walkway the three-step table.
+        Return IIf(F13 = E_TIPOLOGIA_SCALAMOBILE.SCALA_MOBILE, CERCAVERT_1(F61), IIf(F13 = E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_ORIZZONTALE, CERCAVERT_3(F61), CERCAVERT_2(F61)))
     End Function
 
     Shared Function PotenzaPiuAltaPerInterpolazione(F13 As Single, F62 As Single) As Single
-        Return IIf(F13 = 1, CERCAVERT_1(F62), IIf(F13 = 2, CERCAVERT_3(F62), CERCAVERT_2(F62)))
+        Return IIf(F13 = E_TIPOLOGIA_SCALAMOBILE.SCALA_MOBILE, CERCAVERT_1(F62), IIf(F13 = E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_ORIZZONTALE, CERCAVERT_3(F62), CERCAVERT_2(F62)))
     End Function
 
     Shared Function AltezzaPiuBassaPerInterpolazione(F13 As Single, F61 As Single) As Single
-        Return IIf(F13 = 1, CERCAVERT_1(F61), IIf(F13 = 2, CERCAVERT_3(F61), CERCAVERT_2(F61)))
+        Return IIf(F13 = E_TIPOLOGIA_SCALAMOBILE.SCALA_MOBILE, CERCAVERT_1(F61), IIf(F13 = E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_ORIZZONTALE, CERCAVERT_3(F61), CERCAVERT_2(F61)))
     End Function
 
     Shared Function AltezzaPiuAltaPerInterpolazione(F13 As Single, F62 As Single) As Single
-        Return IIf(F13 = 1, CERCAVERT_1(F62), IIf(F13 = 2, CERCAVERT_3(F62), CERCAVERT_2(F62)))
+        Return IIf(F13 = E_TIPOLOGIA_SCALAMOBILE.SCALA_MOBILE, CERCAVERT_1(F62), IIf(F13 = E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_ORIZZONTALE, CERCAVERT_3(F62), CERCAVERT_2(F62)))
     End Function
     Shared Function PotenzaImpianto(F13 As Integer, F19 As Single, F22 As Single, F23 As Boolean, F24 As Single, F63 As Single, F64 As Single, F65 As Single, F66 As Single) As Single
         ' Linear interpolation when F23 is True, otherwise F24. Example: F63=5, F64=7,
         ' F65=4.5, F66=6, F19=5.25 gives 5 + 2*0.75/1.5 = 6. IIf evaluates both arms, and F65
         ' equal to F66 gives an infinite or NaN result.
-        PotenzaImpianto = IIf(F23, IIf(F13 = 1 Or F13 = 3, (F64 - F63) * (F19 - F65) / (F66 - F65) + F63, (F64 - F63) * (F22 - F65) / (F66 - F65) + F63), F24)
+        PotenzaImpianto = IIf(F23, IIf(F13 = E_TIPOLOGIA_SCALAMOBILE.SCALA_MOBILE Or F13 = E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_INCLINATO, (F64 - F63) * (F19 - F65) / (F66 - F65) + F63, (F64 - F63) * (F22 - F65) / (F66 - F65) + F63), F24)
     End Function
 
     ''' <summary>

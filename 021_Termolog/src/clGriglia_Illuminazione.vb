@@ -1240,14 +1240,14 @@ Public Class clGriglia_Illuminazione
         ' 10,000 trips and 0.5 above.
         Dim IIFll_b As Object = IIf((Nc_c > 10000) = 0, 0, 0.5)
 
-        ' For Tipologia 1 or 3, TipoFunzionamento 1 uses h × (1 + d/tan α) divided by the
-        ' efficiency. Other running modes multiply by the efficiency and by IIFll_b with (-1 +
+        ' For an escalator or an inclined walkway, running upward uses h × (1 + d/tan α) divided
+        ' by the efficiency. Running downward multiplies by the efficiency and by IIFll_b with (-1 +
         ' d/tan α). That gives zero up to 10,000 trips and a negative value above, whenever the
         ' slope exceeds about 3°. Other types use the width l and the level difference d instead.
         ' alfa is in degrees and is turned into radians, and dividing by 3.6E+06 turns joules into
         ' kWh. Example: ggS_a = 735,750, h = 5, α = 30° gives 735,750 × 5 × 1.0866 / 0.75 /
         ' 3.6E+06 ≈ 1.48.
-        Dim v4_a_Grad As Object = IIf((elemento.Tipologia = 1) Or (elemento.Tipologia = 3), IIf(elemento.TipoFunzionamento = 1, (((ggS_a * elemento.h) * (1 + (d_b / Math.Tan(elemento.alfa * Math.PI / 180)))) / Em_b) / 3.6E+06, ((((ggS_a * elemento.h) * Em_b) * IIFll_b) * (-1 + (d_b / Math.Tan(elemento.alfa * Math.PI / 180)))) / 3.6E+06), ((((ggS_a * elemento.l) * d_b) / Em_b) / 3.6E+06))
+        Dim v4_a_Grad As Object = IIf((elemento.Tipologia = ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.SCALA_MOBILE) Or (elemento.Tipologia = ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_INCLINATO), IIf(elemento.TipoFunzionamento = ScalaMobile.E_TIPO_FUNZIONAMENTO_SCALAMOBILE.IN_SALITA, (((ggS_a * elemento.h) * (1 + (d_b / Math.Tan(elemento.alfa * Math.PI / 180)))) / Em_b) / 3.6E+06, ((((ggS_a * elemento.h) * Em_b) * IIFll_b) * (-1 + (d_b / Math.Tan(elemento.alfa * Math.PI / 180)))) / 3.6E+06), ((((ggS_a * elemento.l) * d_b) / Em_b) / 3.6E+06))
 
         ' Sum of the partial needs plus the other daily need E_altri_d. It is stored under key 11
         ' and shown as Fabb_energetico.

@@ -263,7 +263,7 @@ Public Class clTrasporto_2016
         Dim NumCorse As Integer
         Dim CodifHmin, CodifHmax As Single
         Dim PHmin, PHmax As Single
-        Dim HMin, HMax As Integer
+        Dim HMin, HMax As Single
 
         Dim Ef_Aut As String
         Dim EpS_Arr As Single
@@ -340,8 +340,8 @@ Public Class clTrasporto_2016
             SconUtenteS = Elem.tBvd * PtotScaleMobili / 2
             Ef_E_altri_d = Elem.tAvd * PtotScaleMobili
 
-            ' The 0.5 factor applies only above 10000 runs a year, and only the second mode of
-            ' moving walkways uses it.
+            ' The 0.5 factor applies only above 10000 runs a year, and only the downward mode of
+            ' escalators and inclined walkways uses it.
             Dim ScontoUtentiNonTrascurabiliScaleMobili As Single = IIf(NumCorse <= 10000, 0, 0.5)
 
             ' This is the weight of the standard passenger mass over all yearly runs, in newtons.
@@ -351,7 +351,7 @@ Public Class clTrasporto_2016
             ' IIf is an ordinary function, so all three expressions, including both Math.Tan
             ' divisions, are worked out for every element before one is picked. alfa is in degrees
             ' and is turned into radians here, and dividing by 3600000 turns joules into kWh.
-            Ef_En = IIf(Elem.Tipologia = Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_INCLINATO Or Elem.Tipologia = Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_ORIZZONTALE, IIf(Elem.TipoFunzionamento = Archivi.ScalaMobile.E_TIPO_FUNZIONAMENTO_SCALAMOBILE.IN_SALITA, Ef_Arr * Elem.h * (1 + gammas / Math.Tan(Elem.alfa * Math.PI / 180)) / Hamm / 3600000, Ef_Arr * Elem.h * Hamm * ScontoUtentiNonTrascurabiliScaleMobili * (-1 + gammas / Math.Tan(Elem.alfa * Math.PI / 180)) / 3600000), Ef_Arr * Elem.l * gammas / Hamm / 3600000)
+            Ef_En = IIf(Elem.Tipologia = Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.SCALA_MOBILE Or Elem.Tipologia = Archivi.ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_INCLINATO, IIf(Elem.TipoFunzionamento = Archivi.ScalaMobile.E_TIPO_FUNZIONAMENTO_SCALAMOBILE.IN_SALITA, Ef_Arr * Elem.h * (1 + gammas / Math.Tan(Elem.alfa * Math.PI / 180)) / Hamm / 3600000, Ef_Arr * Elem.h * Hamm * ScontoUtentiNonTrascurabiliScaleMobili * (-1 + gammas / Math.Tan(Elem.alfa * Math.PI / 180)) / 3600000), Ef_Arr * Elem.l * gammas / Hamm / 3600000)
 
             Fabb_Tot = EpS_Arr + Ef_Aut + SconUtenteS + Ef_E_altri_d + Ef_En + Elem.E_altri_d
 

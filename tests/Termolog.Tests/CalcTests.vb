@@ -62,6 +62,59 @@ Public Class CalcTests
         Assert.Equal(asc.Fabb.Sum(), b.outTRA.QTrasp_Stagionale, 2)
     End Sub
 
+    Private Shared Function ScaleMobiliCalcolate(ParamArray scale As ScalaMobile()) As Double()
+        Dim d = Cartella()
+        Dim p As New clProgetto(d, True)
+        Dim edi As New Edificio.Edificio(True)
+        Dim ui = edi.UnitàImmobiliari(0).GUID
+        For Each s In scale
+            s.GUID_UI = ui
+            edi.Trasporto_ScaleMobili.Add(s)
+        Next
+        Dim t As New clTrasporto_2016(edi, p, d, "", ClGlobal.E_QUANTO_CALCOLO.Tutto)
+        t.ZoneRiscaldate = New Edificio.clCollezione_ZoneRiscaldate(p, d)
+        t.ZoneRiscaldate.Add(Zona(p, d, ui, 500, clProgetto.E_CLASSIFICAZIONE.E_5))
+        t.CalcolaTutto()
+        Return scale.Select(Function(s) s.Fabb.Sum()).ToArray()
+    End Function
+
+    ''' <summary>Escalators and moving walkways (UNI/TS 11300-6, 3000 runs a year): a flat walkway, without slope, is rated
+    ''' by its length, and an escalator by its rise, so one going up needs the runs' lift over 5 m at 30° more than one
+    ''' going down: 3000·75·9,81·5·(1 + 0,05/tan 30°)/0,75 J a day.</summary>
+    <Fact> Sub Trasporto_marciapiede_piano_per_lunghezza_scala_mobile_per_alzata()
+        Dim r = ScaleMobiliCalcolate(New ScalaMobile With {.Tipologia = ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_ORIZZONTALE, .h = 0, .alfa = 0, .l = 40},
+                                     New ScalaMobile With {.Tipologia = ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.SCALA_MOBILE, .h = 5},
+                                     New ScalaMobile With {.Tipologia = ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.SCALA_MOBILE, .h = 5, .TipoFunzionamento = ScalaMobile.E_TIPO_FUNZIONAMENTO_SCALAMOBILE.IN_DISCESA})
+        Assert.False(Double.IsNaN(r(0)) OrElse Double.IsInfinity(r(0)), r(0).ToString())
+        Dim salita = 3000 * 75 * 9.81 * 5 * (1 + 0.05 / Math.Tan(Math.PI / 6)) / 0.75 / 3600000
+        Assert.Equal(365 * 3.6 * salita, r(1) - r(2), 1.0)
+    End Sub
+
+    ''' <summary>An escalator's installed power comes from the class of its rise: 5 m lies between 4,5 and 6 m, so 5 kW.
+    ''' Going down (no lifting term up to 10000 runs) its daily need is 0,2·5 + (2/2 + 10)·5 = 56 kWh.</summary>
+    <Fact> Sub Trasporto_scala_mobile_potenza_dalla_classe_della_sua_alzata()
+        Dim r = ScaleMobiliCalcolate(New ScalaMobile With {.Tipologia = ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.SCALA_MOBILE, .h = 5, .TipoFunzionamento = ScalaMobile.E_TIPO_FUNZIONAMENTO_SCALAMOBILE.IN_DISCESA})
+        Assert.Equal(365 * 3.6 * 56, r(0), 1.0)
+    End Sub
+
+    ''' <summary>The transport results grid's load row: a flat walkway 36 m long is rated by its length
+    ''' (3000·75·9,81·36·0,05/0,75/3,6E+06 = 1,47 a day), an escalator going up by its 5 m rise at 30°
+    ''' (3000·75·9,81·5·(1 + 0,05/tan 30°)/0,75/3,6E+06 = 4,44).</summary>
+    <Fact> Sub Trasporto_griglia_marciapiede_piano_per_lunghezza_scala_in_salita_per_alzata()
+        Dim d = Cartella()
+        Dim p As New clProgetto(d, True) With {.EdificioNonDotatoDiImpianto_ILL_2013 = True, .EdificioNonDotatoDiImpianto_TRA_2013 = False}
+        Dim edi As New Edificio.Edificio(True)
+        edi.Trasporto_ScaleMobili.Add(New ScalaMobile With {.Tipologia = ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.MARCIAPIEDE_MOBILE_ORIZZONTALE, .h = 0, .alfa = 0, .l = 36})
+        edi.Trasporto_ScaleMobili.Add(New ScalaMobile With {.Tipologia = ScalaMobile.E_TIPOLOGIA_SCALAMOBILE.SCALA_MOBILE, .h = 5})
+        Using g As New Syncfusion.Windows.Forms.Grid.GridControl
+            Dim griglia As New Termolog.clGriglia_Illuminazione(edi, p, d, g)
+            griglia.Setta_Um(Termolog.clGriglia_Base.E_UM.MJ)
+            griglia.CreazioneTabelle()
+            Dim carico = Enumerable.Range(1, g.RowCount).Where(Function(r) g(r, 2).Text = "Fabbisogno operativo con carico nominale").Select(Function(r) g(r, 5).Text)
+            Assert.Equal({1.4715.ToString("#,##0.00"), 4.4416.ToString("#,##0.00")}, carico)
+        End Using
+    End Sub
+
     ''' <summary>The 11300 calculation sets up a solar thermal plant serving heating and hot water for both services, with its storage; heating alone without storage gets none.</summary>
     <Fact> Sub Solare_termico_di_riscaldamento_e_acs_serve_entrambi_con_il_suo_accumulo()
         Dim d = Cartella()
