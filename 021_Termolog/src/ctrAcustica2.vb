@@ -970,7 +970,7 @@ Public Class ctrAcustica2
                             _valida = "Massa superficiale > 80 e < 100 kg/m²."
                         ' Indices from 15 on address the user formulas: 15 is FormuleUtenteRw(0),
                         ' 17 is FormuleUtenteRw(2). The other branches use the same scheme with
-                        ' offsets 7, 6 and 4.
+                        ' offsets 4 or 3 (light single or double), 6 and 4.
                         Case Is > 14
                             conta = 15
                             formulaUtente = FormuleUtenteRw(cmbFormuleRw.SelectedIndex - conta)
@@ -982,11 +982,14 @@ Public Class ctrAcustica2
                             _valida = formulaUtente.Valida
 
                     End Select
-                ElseIf Doppia And Leggera Then
+                ElseIf Leggera Then
                     vefexD = True
                     vefexE = True
 
-                    Select Case cmbFormuleRw.SelectedIndex
+                    ' Acustica_RW.RiempiCombo lists the formulas of Cases 1 to 3 for a single light wall and those
+                    ' of Cases 4 and 5 for a double one, each list then a separator and the user formulas, so the
+                    ' position is moved onto these Cases.
+                    Select Case If(cmbFormuleRw.SelectedIndex < 0, -1, cmbFormuleRw.SelectedIndex + If(Doppia, 4, If(cmbFormuleRw.SelectedIndex < 3, 1, 3)))
                         Case 0
                             rw = 20 * Math.Log10(Massa) - 2
                             _valida = "Per" & vbTab & "partizioni orizzontali, pareti di tipo massivo singole o doppie con massa superficiale > 80 kg/m²."
@@ -1009,7 +1012,8 @@ Public Class ctrAcustica2
                             rw = 20 * Math.Log10(Massa) + 10 * Math.Log10(spes) + interca + 12
                             _valida = "La relazione vale per le pareti leggere con massa < 70-80 kg/m² e d < 25-30 cm."
                         Case Is > 6
-                            conta = 7
+                            ' The user formulas start at position 4 of the single list and 3 of the double one.
+                            conta = If(Doppia, 3, 4)
                             formulaUtente = FormuleUtenteRw(cmbFormuleRw.SelectedIndex - conta)
                             vefexD = formulaUtente.B <> 0
                             vefexE = formulaUtente.C <> 0

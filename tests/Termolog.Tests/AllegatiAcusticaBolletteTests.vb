@@ -45,6 +45,29 @@ Public Class AllegatiAcusticaBolletteTests
         End Using
     End Sub
 
+    ' A light wall of 20 kg/m² by relation, d 10 and e 3: the first formula of the single wall's list (IEN 1) gives
+    ' 20 log 20 + 20 log 10 + 3 - 6 = 43.0 dB, the first of the double wall's list (laboratory) 20 log 20 + 10 log 10 + 3 + 5.
+    <Fact> Sub Acustica_parete_leggera_calcola_rw_con_la_relazione_scelta()
+        Dim s As New Global.TERMOLOG.Archivi.Elementi.Opaca
+        s.Materiali.Add(New Global.TERMOLOG.Archivi.Elementi.Materiale With {.Tipo = 2, .Spessore = 20, .Ro = 1000})
+        Using c As New Termolog.ctrAcustica2
+            c.New_Load(s, False)
+            c.TipoDiCalcoloRw = Global.TERMOLOG.Archivi.Elementi.BaseAcustica.ETIPOCALCOLO.CORRELAZIONI
+            c.Massa = 20
+            CType(Campo(c, "txtd"), System.Windows.Forms.TextBox).Text = "10"
+            CType(Campo(c, "txte"), System.Windows.Forms.TextBox).Text = "3"
+            Dim formule = CType(Campo(c, "cmbFormuleRw"), System.Windows.Forms.ComboBox)
+            Campo(c, "chkLeggera").Checked = True
+            formule.SelectedIndex = 0
+            c.Calcolo()
+            Assert.Equal(43.0.ToString("0.0"), CType(Campo(c, "txtrw"), System.Windows.Forms.TextBox).Text)
+            Campo(c, "chkDoppia").Checked = True
+            formule.SelectedIndex = 0
+            c.Calcolo()
+            Assert.Equal(44.0.ToString("0.0"), CType(Campo(c, "txtrw"), System.Windows.Forms.TextBox).Text)
+        End Using
+    End Sub
+
     ' Three bills of 2024, 100 each: the 2024 year button excludes them all, so the bills kept (and their yearly mean)
     ' count none of them.
     <Fact> Sub Bollette_il_pulsante_dell_anno_le_esclude_e_aggiorna_il_totale()
