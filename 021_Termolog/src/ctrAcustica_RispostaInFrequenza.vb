@@ -402,10 +402,10 @@ Public Class ctrAcustica_RispostaInFrequenza
     End Sub
 
     ''' <summary>
-    ''' Reads column 1 of the octave rows into vfb (index 0 = 125 Hz) and returns that same array,
-    ''' with v set to their sum. A non-numeric cell keeps the value vfb already held.
+    ''' Reads column colonna (1 R, 2 Ln) of the octave rows into vfb (index 0 = 125 Hz) and returns
+    ''' that same array, with v set to their sum. A non-numeric cell keeps the value vfb already held.
     ''' </summary>
-    Public Function FillArray4(ByRef v As Double) As Double()
+    Public Function FillArray4(ByRef v As Double, Optional colonna As Integer = 1) As Double()
         On Error Resume Next
         Dim i As Integer
         Dim indice As Integer
@@ -415,8 +415,8 @@ Public Class ctrAcustica_RispostaInFrequenza
             If i > Me.GridControl2.RowCount Then
                 Continue For
             End If
-            If IsNumeric(Me.GridControl2(i, 1).Text) Then
-                vfb(indice) = Me.GridControl2(i, 1).Text
+            If IsNumeric(Me.GridControl2(i, colonna).Text) Then
+                vfb(indice) = Me.GridControl2(i, colonna).Text
             End If
             v = v + vfb(indice)
             indice += 1
@@ -425,9 +425,9 @@ Public Class ctrAcustica_RispostaInFrequenza
     End Function
 
     ''' <summary>
-    ''' Same for every row into vf (index 0 = 100 Hz). Both fill methods read column 1 only.
+    ''' Same for every row into vf (index 0 = 100 Hz).
     ''' </summary>
-    Public Function FillArray15(ByRef v As Double) As Double()
+    Public Function FillArray15(ByRef v As Double, Optional colonna As Integer = 1) As Double()
         On Error Resume Next
         Dim i As Integer
 
@@ -436,8 +436,8 @@ Public Class ctrAcustica_RispostaInFrequenza
             If i > Me.GridControl2.RowCount Then
                 Continue For
             End If
-            If IsNumeric(Me.GridControl2(i, 1).Text) Then
-                vf(i - 1) = Me.GridControl2(i, 1).Text
+            If IsNumeric(Me.GridControl2(i, colonna).Text) Then
+                vf(i - 1) = Me.GridControl2(i, colonna).Text
             End If
             v = v + vf(i - 1)
         Next
@@ -623,7 +623,8 @@ Public Class ctrAcustica_RispostaInFrequenza
     End Sub
 
     ''' <summary>
-    ''' vfb and vf must be refilled first, because every rating reads them.
+    ''' vfb and vf must be refilled before each rating, because every rating reads them: from the Ln
+    ''' column for the impact rating and Cl, from column 1 for the airborne one.
     ''' </summary>
     Private Sub Calcolo()
 
@@ -635,15 +636,17 @@ Public Class ctrAcustica_RispostaInFrequenza
         Dim SommaRw As Double
         Dim SommaLn As Double
 
-        vfb = FillArray4(SommaLn)
-        vf = FillArray15(SommaRw)
-
         If Me.Solaio Then
-            ' The impact rating only feeds Cl; RW is then reused for the airborne rating.
+            ' RW holds the impact rating for Cl, then is reused for the airborne rating.
+            vfb = FillArray4(SommaLn, 2)
+            vf = FillArray15(SommaLn, 2)
             RW = Calcolaf_Ln()
             Dim Cl As Double = Calcola_Cl(RW)
             Me.txtCl.Text = Cl.ToString("0.0")
         End If
+
+        vfb = FillArray4(SommaLn)
+        vf = FillArray15(SommaRw)
 
         RW = Calcolaf()
         Dim C As Double = Calcola_C(RW)
@@ -764,8 +767,8 @@ Public Class ctrAcustica_RispostaInFrequenza
         For j As Integer = 0 To 15
             cRiferimento(j) = RifRifB(j)
         Next
-        ' Calcolo later overwrites RWcalcolato with its own result.
-        Me.RWcalcolato = RW.ToString("0.0")
+        ' The impact rating, which the host shows as Ln,w when ValueChanged is raised.
+        Me.LnWcalcolato = RW.ToString("0.0")
 
         Return RW
     End Function

@@ -68,6 +68,21 @@ Public Class AllegatiAcusticaBolletteTests
         End Using
     End Sub
 
+    ' A floor's spectrum, R 50 dB in every third-octave band and Ln 60 dB (70 at 100 Hz): the impact rating (65) and Cl
+    ' (round(10 log(15·10^6 + 10^7)) - 15 - 65 = -6) come from the Ln column.
+    <Fact> Sub Spettro_di_un_solaio_calcola_ln_e_cl_dalla_colonna_ln()
+        Dim dati As New Global.TERMOLOG.Archivi.Elementi.BaseAcustica With {.Ottave = False}
+        For i = 0 To 15
+            dati.Rw_F(i) = 50
+            dati.Ln_F(i) = If(i = 0, 70, 60)
+        Next
+        Using c As New Termolog.ctrAcustica_RispostaInFrequenza With {.Solaio = True, .DatiAcustici = dati}
+            c.New_Load()
+            Assert.Equal(65.0, c.LnWcalcolato)
+            Assert.Equal((-6.0).ToString("0.0"), CType(Campo(c, "txtCl"), System.Windows.Forms.TextBox).Text)
+        End Using
+    End Sub
+
     ' Three bills of 2024, 100 each: the 2024 year button excludes them all, so the bills kept (and their yearly mean)
     ' count none of them.
     <Fact> Sub Bollette_il_pulsante_dell_anno_le_esclude_e_aggiorna_il_totale()
