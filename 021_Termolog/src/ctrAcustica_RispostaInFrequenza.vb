@@ -224,8 +224,9 @@ Public Class ctrAcustica_RispostaInFrequenza
         rif_rw = Me.DatiAcustici.RwRef_F
         rif_ln = Me.DatiAcustici.LnRef_F
 
-        ' Rewritten because InitGrid ran in the constructor, before nomeColonna1 could be set.
+        ' Rewritten because InitGrid ran in the constructor, before nomeColonna1 and Solaio could be set.
         Me.GridControl2(0, 1).Text = String.Format("{0} [dB]", Me.nomeColonna1)
+        Me.GridControl2.HideCols(2) = Not Me.Solaio
         For i = 1 To Me.GridControl2.RowCount
             Me.GridControl2(i, 1).Text = RW(i - 1).ToString
             Me.GridControl2(i, 2).Text = Ln(i - 1).ToString
@@ -290,7 +291,8 @@ Public Class ctrAcustica_RispostaInFrequenza
         On Error Resume Next
         Strumenti.Griglia.initGriglia(Me.GridControl2, Me.BackColor, New Syncfusion.Drawing.BrushInfo(Color.FromArgb(213, 220, 226)))
         ' 17 rows add the 4000 Hz band. Rows, labels and hidden columns follow FonoAssorbente and
-        ' Solaio as they are when this runs; later changes take effect only through Reset.
+        ' Solaio as they are when this runs; later changes take effect only through Reset (the Ln
+        ' column also through Mostra).
         Me.GridControl2.RowCount = IIf(Me.FonoAssorbente, 17, 16)
         Me.GridControl2.ColCount = 4
         Me.GridControl2.Item(0, 0).Text = "f [Hz]"

@@ -83,6 +83,16 @@ Public Class AllegatiAcusticaBolletteTests
         End Using
     End Sub
 
+    ' A floor's spectrum shows its Ln column, a wall's does not.
+    <Fact> Sub Spettro_mostra_la_colonna_ln_per_i_solai()
+        For Each solaio In {True, False}
+            Using c As New Termolog.ctrAcustica_RispostaInFrequenza With {.Solaio = solaio, .DatiAcustici = New Global.TERMOLOG.Archivi.Elementi.BaseAcustica}
+                c.New_Load()
+                Assert.Equal(Not solaio, CType(Campo(c, "GridControl2"), Syncfusion.Windows.Forms.Grid.GridControl).HideCols(2))
+            End Using
+        Next
+    End Sub
+
     ' Three bills of 2024, 100 each: the 2024 year button excludes them all, so the bills kept (and their yearly mean)
     ' count none of them.
     <Fact> Sub Bollette_il_pulsante_dell_anno_le_esclude_e_aggiorna_il_totale()
