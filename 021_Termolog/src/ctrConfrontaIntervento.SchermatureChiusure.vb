@@ -454,8 +454,8 @@ Partial Public Class ctrConfrontaIntervento
 
 
         Else
-            fine.primoVetro.NomeOpaca_Vetro = nomevetro
-            fine.primoVetro.indexProprieta = 1
+            fine.secondoVetro.NomeOpaca_Vetro = nomevetro
+            fine.secondoVetro.indexProprieta = 1
             fine.secondoCoeffTrasmSolare.indexTipoVetro = Termolog.Archivi.Elementi.Finestra.E_TIPO_VETRO.TRIPLO_VETRO_CON_DOPPIO_RIVESTIMENTO_BASSO_EMISSIVO
             fine.Calcola_Ug(False)
         End If

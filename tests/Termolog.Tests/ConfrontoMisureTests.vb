@@ -50,6 +50,25 @@ Public Class ConfrontoMisureTests
         End Using
     End Sub
 
+    ''' <summary>Incentive improvement of a double window: its second glazing gets the triple glass too, and that glass's Ug.</summary>
+    <Fact> Sub Finestra_doppia_migliorata_cambia_anche_il_secondo_vetro()
+        ' The glass is made from the archive's glass and gas rows.
+        Dim archivio = TERMOLOG.Strumenti.Programma.Nome_db().Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(archivio))
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Archivi", "ArchivioGenerale.sdf"), archivio, True)
+        FinestraPulsantiTests.FinestraConNuovoProgetto()
+        Using c As New Termolog.ctrConfrontaIntervento
+            c.New_LOAD(ClGlobal.edificio, ClGlobal.edificio.GUID, ClGlobal.prog, ClGlobal.folderTemp, False, False, False, "")
+            Dim db = TERMOLOG.Strumenti.Programma.Nome_dbRelazioneCorrente(ClGlobal.folderTemp)
+            Dim args As Object() = {New Global.TERMOLOG.Archivi.Elementi.Finestra(db, ClGlobal.prog, ClGlobal.folderTemp) With {.Doppio = True}, 1.3F, "Finestra", "S"}
+            c.GetType().GetMethod("MiglioraFinestra", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, args)
+            Dim f = CType(args(0), Global.TERMOLOG.Archivi.Elementi.Finestra)
+            Assert.Equal("vetro triplo (4-12-4-12-4) aria BE", f.secondoVetro.NomeOpaca_Vetro)
+            Assert.True(f.primoVetro.Ug > 0)
+            Assert.Equal(f.primoVetro.Ug, f.secondoVetro.Ug)
+        End Using
+    End Sub
+
     ''' <summary>Measure chooser: a generator picked from its button's popup after a click on the pumps' button reports the generators' measure.</summary>
     <Fact> Sub Scelta_voce_del_menu_riporta_il_bottone_che_la_contiene()
         ClGlobal.prog = New clProgetto
