@@ -333,7 +333,9 @@ Partial Public Class ctrConfronta_Intervento
                         Me.PanelOpzioni_CalcoloArea.Visible = False
                 End Select
             Else
-                Select Case Me.cmbTipo.SelectedIndex
+                ' This list (InitForm) has no structure toward the ground: from index 4 on it holds the
+                ' thermal bridge, the roller-shutter box and the ceiling, one place before their Cases.
+                Select Case If(Me.cmbTipo.SelectedIndex < 4, Me.cmbTipo.SelectedIndex, Me.cmbTipo.SelectedIndex + 1)
                     Case 0 'Parete
                         Return E_CMBTIPO.Parete
 

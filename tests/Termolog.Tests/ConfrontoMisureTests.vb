@@ -69,6 +69,19 @@ Public Class ConfrontoMisureTests
         End Using
     End Sub
 
+    ''' <summary>Measure panel with the REN lists (skipREN off): a thermal bridge's measure shown and saved stays a thermal bridge.</summary>
+    <Fact> Sub Intervento_su_ponte_termico_resta_ponte_termico()
+        FinestraPulsantiTests.FinestraConNuovoProgetto()
+        Dim s As New Sostituzione With {.Tipo = Sostituzione.E_TIPO_SOSTITUZIONES.E_STRUTTURA, .TipoStruttura = Sostituzione.E_TIPO_STRUTTURAS.E_PONTE}
+        Using c As New Termolog.ctrConfronta_Intervento With {.skipREN = False, .TipoREN = Scenario.E_TIPO_REN.REN1}
+            c.Sostituzione = s
+            c.GruppiPresenti = New List(Of String)
+            c.New_Load()
+            c.Registra()
+        End Using
+        Assert.Equal(Sostituzione.E_TIPO_STRUTTURAS.E_PONTE, s.TipoStruttura)
+    End Sub
+
     ''' <summary>Measure chooser: a generator picked from its button's popup after a click on the pumps' button reports the generators' measure.</summary>
     <Fact> Sub Scelta_voce_del_menu_riporta_il_bottone_che_la_contiene()
         ClGlobal.prog = New clProgetto
