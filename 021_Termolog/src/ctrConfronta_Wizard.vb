@@ -573,8 +573,9 @@ Public Class ctrConfronta_Wizard
             ListViewEx1.Items.Add(newItm)
         Next
 
-        ' An empty scenario is not added.
-        If sca.Sostituzioni.Count > 0 Then pScenari.Add(sca)
+        ' Added even when empty, so the windows and the bridges stay at the indexes their rows' Tag
+        ' holds; Registra_UI drops the empty scenarios from what it saves.
+        pScenari.Add(sca)
 
         sca = New Certificazione.Scenario(GUID_UI, ClGlobal.folderTemp)
         sca.Descrizione = "Intervento sui serramenti"
@@ -646,7 +647,7 @@ Public Class ctrConfronta_Wizard
             ListViewEx1.Items.Add(newItm)
         Next
 
-        If sca.Sostituzioni.Count > 0 Then pScenari.Add(sca)
+        pScenari.Add(sca)
 
         sca = New Certificazione.Scenario(GUID_UI, ClGlobal.folderTemp)
         sca.Descrizione = My.Resources.Intervento_sui_ponti_termici

@@ -82,6 +82,27 @@ Public Class ConfrontoMisureTests
         Assert.Equal(Sostituzione.E_TIPO_STRUTTURAS.E_PONTE, s.TipoStruttura)
     End Sub
 
+    ''' <summary>Scenario wizard on a dwelling whose only dispersing element is a thermal bridge: the bridge's row finds its
+    ''' own scenario at the index its Tag holds.</summary>
+    <Fact> Sub Wizard_con_soli_ponti_la_riga_trova_il_suo_scenario()
+        FinestraTests.NuovoProgettoConParete(0)
+        Using cn As New System.Data.SqlServerCe.SqlCeConnection("Data Source=" & ClGlobal.File_DB)
+            cn.Open()
+            Using cmd = cn.CreateCommand()
+                cmd.CommandText = "UPDATE Dispersioni SET tipostru = @tipo"
+                cmd.Parameters.AddWithValue("@tipo", CInt(clProprietaProgetto.E_TIPO_STRUTTURA.PONTE))
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Using w As New Termolog.ctrConfronta_Wizard
+            Const Privati = BindingFlags.Instance Or BindingFlags.NonPublic
+            w.GetType().GetMethod("Mostra", Privati, Nothing, {GetType(String)}, Nothing).Invoke(w, {ClGlobal.edificio.GUID})
+            Dim riga = Campo(Of ListView)(w, "ListViewEx2").Items.Cast(Of ListViewItem)().Single()
+            Dim scenari = CType(w.GetType().GetField("pScenari", Privati).GetValue(w), Scenari)
+            Assert.Contains(scenari(CInt(riga.Tag)).Sostituzioni, Function(x) x.GUID = riga.Name)
+        End Using
+    End Sub
+
     ''' <summary>Measure chooser: a generator picked from its button's popup after a click on the pumps' button reports the generators' measure.</summary>
     <Fact> Sub Scelta_voce_del_menu_riporta_il_bottone_che_la_contiene()
         ClGlobal.prog = New clProgetto
